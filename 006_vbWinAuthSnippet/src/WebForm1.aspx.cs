@@ -1,0 +1,98 @@
+using System;
+using System.ComponentModel;
+using System.Runtime.CompilerServices;
+using System.Web;
+using System.Web.SessionState;
+using System.Web.UI;
+using System.Web.UI.WebControls;
+using System.Web.UI.HtmlControls;
+
+namespace vbWinAuthSnippet {
+	public partial class WebForm1: Page
+	{
+		public WebForm1()
+		{
+			Init += new EventHandler(Page_Init);
+			Load += new EventHandler(Page_Load);
+		}
+
+		protected virtual HtmlGenericControl spnAuthenticationType
+		{
+			get
+			{
+                return this._spnAuthenticationType;
+			}
+			// Synchronized locks on this page instance for the duration of the set. The getter
+			// takes no lock.
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			set
+			{
+				if (!(this._spnAuthenticationType == null)) {
+				}
+				this._spnAuthenticationType = value;
+				if (!(this._spnAuthenticationType == null)) {
+				}
+			}
+		}
+
+		protected virtual HtmlGenericControl spnAuthenticated
+		{
+			get
+			{
+				return this._spnAuthenticated;
+			}
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			set
+			{
+				if (!(this._spnAuthenticated == null)) {
+				}
+				this._spnAuthenticated = value;
+				if (!(this._spnAuthenticated == null)) {
+				}
+			}
+		}
+
+		protected virtual HtmlGenericControl spnUserName
+		{
+			get
+			{
+				return this._spnUserName;
+			}
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			set
+			{
+				if (!(this._spnUserName == null)) {
+				}
+				this._spnUserName = value;
+				if (!(this._spnUserName == null)) {
+				}
+			}
+		}
+
+#region "Designer Generated Code"
+
+		private void InitializeComponent()
+		{
+		}
+
+#endregion
+
+		private void Page_Init(object sender, EventArgs e)
+		{
+			//CODEGEN: This call is required by the ASP.NET Web Form Designer.
+			InitializeComponent();
+		}
+
+		/// <summary>
+		/// Each span is cast to HtmlContainerControl so InnerText can be set. InnerText
+		/// HTML-encodes the text, so a name containing markup is shown literally rather than
+		/// rendered. The spans must already be assigned when Load runs, or these lines throw.
+		/// </summary>
+		private void Page_Load(object sender, EventArgs e)
+		{
+			((System.Web.UI.HtmlControls.HtmlContainerControl)spnAuthenticated).InnerText = Microsoft.VisualBasic.CompilerServices.StringType.FromBoolean(User.Identity.IsAuthenticated);
+			((System.Web.UI.HtmlControls.HtmlContainerControl)spnUserName).InnerText = User.Identity.Name;
+			((System.Web.UI.HtmlControls.HtmlContainerControl)spnAuthenticationType).InnerText = User.Identity.AuthenticationType;
+		}
+	}
+}

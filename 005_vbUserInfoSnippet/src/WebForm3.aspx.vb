@@ -113,6 +113,7 @@ Public Class CookieXML
 		If dr Is Nothing Then
 			' This is a new user. Add a new record.
 			dr = ds.Tables("User").NewRow()
+			dr.Item("ID") = UserID
 			ds.Tables("User").Rows.Add(dr)
 		End If
 		' Update the values from the controls.

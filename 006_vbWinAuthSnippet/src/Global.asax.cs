@@ -13,6 +13,8 @@ namespace vbWinAuthSnippet {
 			InitializeComponent();
 		}
 
+		private void InitializeComponent() {}
+
 		/// <summary>
 		/// These handlers are intentionally empty. ASP.NET binds them by name, so renaming one
 		/// silently stops it being called.

@@ -16,6 +16,10 @@ namespace vbWinAuthSnippet {
 			Load += new EventHandler(Page_Load);
 		}
 
+		private HtmlGenericControl _spnAuthenticationType;
+		private HtmlGenericControl _spnAuthenticated;
+		private HtmlGenericControl _spnUserName;
+
 		protected virtual HtmlGenericControl spnAuthenticationType
 		{
 			get

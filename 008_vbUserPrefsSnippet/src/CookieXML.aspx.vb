@@ -114,6 +114,7 @@ Public Class CookieXML
         If dr Is Nothing Then
             ' Create a new row
             dr = ds.Tables("User").NewRow()
+            dr("ID") = UserID
             ds.Tables("User").Rows.Add(dr)
         End If
 

@@ -13,9 +13,11 @@ Public Class LUHNChecker
 
     Public Sub New()
         MyBase.New()
-        ' Every new instance starts at this endpoint. Changing Url on an instance redirects only
-        ' that instance.
+        ' Every new instance starts at this endpoint, or at the appSettings value named after the
+        ' class when it is set. Changing Url on an instance redirects only that instance.
         Me.Url = "https://secure.cdyne.com/creditcardverify/luhnchecker.asmx"
+        Dim urlSetting As String = System.Configuration.ConfigurationSettings.AppSettings("vbWebSrvSnippet.com.cdyne.secure.LUHNChecker")
+        If Not urlSetting Is Nothing Then Me.Url = urlSetting
     End Sub
 
 

@@ -23,8 +23,11 @@ Namespace net.effective_web.webservice
         '''<remarks/>
         Public Sub New()
             MyBase.New
-            ' Every new instance starts at this plain HTTP endpoint.
+            ' Every new instance starts at this plain HTTP endpoint, or at the appSettings value
+            ' named after the class when it is set.
             Me.Url = "http://webservice.effective-web.net/globalself/GlobalSelfDailyThought.ASP"
+            Dim urlSetting As String = System.Configuration.ConfigurationSettings.AppSettings("vbWebSrvSnippet.net.effective_web.webservice.GlobalSelfDailyThought")
+            If Not urlSetting Is Nothing Then Me.Url = urlSetting
         End Sub
 
         '''<remarks/>

@@ -31,8 +31,8 @@ Public Class [Global]
 #Region " Member Variables "
 
 	''' <summary>
-	''' Set only by the authenticate handler below on this application instance; stays Nothing
-	''' until an authenticated request runs there.
+	''' Set only by the authenticate handler below on this application instance; cleared at the
+	''' start of each request, so it stays Nothing unless this request is authenticated.
 	''' </summary>
 	Private m_PassportArgs As Object
 
@@ -55,7 +55,7 @@ Public Class [Global]
 
 	Sub Application_BeginRequest(ByVal sender As Object, ByVal e As EventArgs)
 		' Fires at the beginning of each request
-
+		m_PassportArgs = Nothing
 	End Sub
 
 	Sub Application_AuthenticateRequest(ByVal sender As Object, ByVal e As EventArgs)
@@ -84,7 +84,7 @@ Public Class [Global]
 	''' it stops it from running.
 	''' </summary>
 	Private Sub PassportAuthentication_OnAuthenticate(ByVal sender As Object, ByVal e As System.Web.Security.PassportAuthenticationEventArgs)
-		' Unauthenticated requests write nothing and leave the stored arguments unchanged.
+		' Unauthenticated requests write nothing and leave the stored arguments empty.
 		' Profile values are HTML-encoded because they go into the response as markup.
 		If e.Identity.IsAuthenticated Then
 

@@ -44,11 +44,12 @@ Public Class LongCookie
 					txtLastName.Text = cookie("LastName")
 					txtStreet.Text = cookie("Street")
 					txtCity.Text = cookie("City")
-					drpState.SelectedItem.Value = cookie("State")
+					drpState.SelectedIndex = drpState.Items.IndexOf(drpState.Items.FindByValue(cookie("State")))
 					txtZIP.Text = cookie("ZIP")
 
 					' Update expiration date.
-					Response.Cookies("UserInfo").Expires = Date.Now.AddDays(1)
+					cookie.Expires = Date.Now.AddDays(1)
+					Response.Cookies.Add(cookie)
 
 					litMessage.Text = "To change your address information, " & _
 					  "enter the new information below and click OK."

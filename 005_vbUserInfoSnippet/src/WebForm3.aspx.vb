@@ -73,8 +73,10 @@ Public Class CookieXML
 		cookie.Expires = Date.Now.AddDays(30)
 		Response.Cookies.Add(cookie)
 
-		' Update the XML file.
-		Call SetUserInfo(cookie.Value)
+		' Update the XML file, one visitor at a time.
+		SyncLock GetType(CookieXML)
+			Call SetUserInfo(cookie.Value)
+		End SyncLock
 	End Sub
 
 
@@ -99,7 +101,7 @@ Public Class CookieXML
 			txtLastName.Text = CStr(dr.Item("LastName"))
 			txtStreet.Text = CStr(dr.Item("Street"))
 			txtCity.Text = CStr(dr.Item("City"))
-			drpState.SelectedItem.Text = CStr(dr.Item("State"))
+			drpState.SelectedIndex = drpState.Items.IndexOf(drpState.Items.FindByText(CStr(dr.Item("State"))))
 			txtZIP.Text = CStr(dr.Item("ZIP"))
 		End If
 	End Sub

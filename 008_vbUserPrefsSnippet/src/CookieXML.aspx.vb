@@ -71,7 +71,10 @@ Public Class CookieXML
         cookieUserID.Expires = DateTime.Now.AddDays(30)
         Response.Cookies.Add(cookieUserID)
 
-        SetUserInfo(cookieUserID.Value)
+        ' One visitor at a time reads, changes and rewrites the XML file.
+        SyncLock GetType(CookieXML)
+            SetUserInfo(cookieUserID.Value)
+        End SyncLock
 
     End Sub
 
@@ -93,7 +96,7 @@ Public Class CookieXML
         txtLastName.Text = CStr(dr("LastName"))
         txtStreet.Text = CStr(dr("Street"))
         txtCity.Text = CStr(dr("City"))
-        drpState.SelectedItem.Text = CStr(dr("State"))
+        drpState.SelectedIndex = drpState.Items.IndexOf(drpState.Items.FindByText(CStr(dr("State"))))
         txtZIP.Text = CStr(dr("ZIP"))
 
     End Sub

@@ -37,7 +37,7 @@ Public Class LongCookie
                 txtLastName.Text = userData("LastName")
                 txtStreet.Text = userData("Street")
                 txtCity.Text = userData("City")
-                drpState.SelectedItem.Value = userData("State")
+                drpState.SelectedIndex = drpState.Items.IndexOf(drpState.Items.FindByValue(userData("State")))
                 txtZIP.Text = userData("ZIP")
                 ' and set the expiration date another 30 days in the future
                 userData.Expires = DateTime.Now.AddDays(30)

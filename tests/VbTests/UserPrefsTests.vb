@@ -25,6 +25,8 @@ Public Class UserPrefsTests
         session.PostBack(page, "butOK", Address("Ann"))
         Assert.Contains("FirstName=Ann", session.Cookies.GetCookies(New Uri(page))("UserInfo").Value)
         AssertFormFilled(session.GetPage(page), "Ann")
+        ' The later visit renews the cookie with its values.
+        AssertFormFilled(session.GetPage(page), "Ann")
     End Sub
 
     <Theory>
@@ -47,7 +49,8 @@ Public Class UserPrefsTests
     Private Shared Sub AssertFormFilled(html As String, firstName As String)
         Assert.Contains("value=""" & firstName & """ name=""txtFirstName""", html)
         Assert.Contains("value=""Reno"" name=""txtCity""", html)
-        Assert.Contains("selected=""selected"" value=""NY""", html)
+        Assert.Contains("<option selected=""selected"" value=""NY"">NY</option>", html)
+        Assert.Contains("<option value=""CA"">CA</option>", html)
     End Sub
 
     Private Shared Function FirstNamesStored(part As String, userID As String) As String()

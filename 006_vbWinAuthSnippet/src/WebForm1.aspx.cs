@@ -31,11 +31,7 @@ namespace vbWinAuthSnippet {
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				if (!(this._spnAuthenticationType == null)) {
-				}
 				this._spnAuthenticationType = value;
-				if (!(this._spnAuthenticationType == null)) {
-				}
 			}
 		}
 
@@ -48,11 +44,7 @@ namespace vbWinAuthSnippet {
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				if (!(this._spnAuthenticated == null)) {
-				}
 				this._spnAuthenticated = value;
-				if (!(this._spnAuthenticated == null)) {
-				}
 			}
 		}
 
@@ -65,11 +57,7 @@ namespace vbWinAuthSnippet {
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				if (!(this._spnUserName == null)) {
-				}
 				this._spnUserName = value;
-				if (!(this._spnUserName == null)) {
-				}
 			}
 		}
 
@@ -88,15 +76,14 @@ namespace vbWinAuthSnippet {
 		}
 
 		/// <summary>
-		/// Each span is cast to HtmlContainerControl so InnerText can be set. InnerText
-		/// HTML-encodes the text, so a name containing markup is shown literally rather than
-		/// rendered. The spans must already be assigned when Load runs, or these lines throw.
+		/// InnerText HTML-encodes the text, so a name containing markup is shown literally rather
+		/// than rendered. The spans must already be assigned when Load runs, or these lines throw.
 		/// </summary>
 		private void Page_Load(object sender, EventArgs e)
 		{
-			((System.Web.UI.HtmlControls.HtmlContainerControl)spnAuthenticated).InnerText = Microsoft.VisualBasic.CompilerServices.StringType.FromBoolean(User.Identity.IsAuthenticated);
-			((System.Web.UI.HtmlControls.HtmlContainerControl)spnUserName).InnerText = User.Identity.Name;
-			((System.Web.UI.HtmlControls.HtmlContainerControl)spnAuthenticationType).InnerText = User.Identity.AuthenticationType;
+			spnAuthenticated.InnerText = User.Identity.IsAuthenticated.ToString();
+			spnUserName.InnerText = User.Identity.Name;
+			spnAuthenticationType.InnerText = User.Identity.AuthenticationType;
 		}
 	}
 }

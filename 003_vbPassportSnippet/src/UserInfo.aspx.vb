@@ -40,7 +40,7 @@ Public Class WebForm1
 
     Private Sub butSignOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSignOut.Click
 
-        'To sign a user out in PassportUser authenticated applications, expire the Passport cookies
+        'To sign a user out in Passport-authenticated applications, expire the Passport cookies
         Response.Cookies("MSPProf").Expires = Now
         Response.Cookies("MSPAuth").Expires = Now
         Response.Cookies("MSPSecAuth").Expires = Now

@@ -19,7 +19,7 @@ namespace csTestFlash
         /// <returns>true if passed without error</returns>
         private static bool TestFlashCardClass()
         {
-            csFlashCards.FlashCardClass f1 = new csFlashCards.FlashCardClass();
+            FlashCardClass f1 = new FlashCardClass();
             if (f1 == null)
             {
                 Console.WriteLine("FlashCardClass failed");
